@@ -1,0 +1,16 @@
+Imports System.Web
+
+Public Class Test1
+    Inherits System.Web.UI.Page
+
+    Protected Sub Page_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+
+    End Sub
+
+    ''' <summary>
+    ''' Raised during a postback after the list's selection has changed.
+    ''' </summary>
+    Private Sub DropDownList1_SelectedIndexChanged(sender As Object, e As EventArgs) Handles DropDownList1.SelectedIndexChanged
+        MsgBox(DropDownList1.SelectedValue.ToString)
+    End Sub
+End Class
