@@ -164,7 +164,7 @@ Partial Public Class htl_edit
     '''Campo generado automáticamente.
     '''Para modificarlo, mueva la declaración del campo del archivo del diseñador al archivo de código subyacente.
     '''</remarks>
-    Protected WithEvents inpEmailID As Global.System.Web.UI.HtmlControls.HtmlInputGenericControl
+    Protected WithEvents inpEmailID As Global.System.Web.UI.HtmlControls.HtmlInputText
 
     '''<summary>
     '''Control inpEmail2ID.
@@ -173,7 +173,7 @@ Partial Public Class htl_edit
     '''Campo generado automáticamente.
     '''Para modificarlo, mueva la declaración del campo del archivo del diseñador al archivo de código subyacente.
     '''</remarks>
-    Protected WithEvents inpEmail2ID As Global.System.Web.UI.HtmlControls.HtmlInputGenericControl
+    Protected WithEvents inpEmail2ID As Global.System.Web.UI.HtmlControls.HtmlInputText
 
     '''<summary>
     '''Control txtHtlTwitterID.
@@ -326,7 +326,7 @@ Partial Public Class htl_edit
     '''Campo generado automáticamente.
     '''Para modificarlo, mueva la declaración del campo del archivo del diseñador al archivo de código subyacente.
     '''</remarks>
-    Protected WithEvents inpContNwEmailID As Global.System.Web.UI.HtmlControls.HtmlInputGenericControl
+    Protected WithEvents inpContNwEmailID As Global.System.Web.UI.HtmlControls.HtmlInputText
 
     '''<summary>
     '''Control inpContNwTelfID.

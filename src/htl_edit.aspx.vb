@@ -45,7 +45,7 @@ Public Class htl_edit
 
         strSelect = "SELECT * FROM dbo.QV_IVA WHERE Estatus = 1"
 
-        adpQueryIva = New SqlClient.SqlDataAdapter(strSelect, "Data Source=dbserver.example;Initial Catalog=QVTAG;User ID=<db-user>;Password=<db-password>")
+        adpQueryIva = New SqlClient.SqlDataAdapter(strSelect, ConfigurationManager.ConnectionStrings("QVTAG").ConnectionString)
 
         dtbIva = New DataTable
 
@@ -70,7 +70,7 @@ Public Class htl_edit
 
         strSelect = "SELECT *,Codigo + ' ' + Moneda AS Descripcion FROM QVTAG.dbo.QV_Monedas WHERE Id_Moneda IN (7,43)"
 
-        adpQueryMonedas = New SqlClient.SqlDataAdapter(strSelect, "Data Source=dbserver.example;Initial Catalog=QVTAG;User ID=<db-user>;Password=<db-password>")
+        adpQueryMonedas = New SqlClient.SqlDataAdapter(strSelect, ConfigurationManager.ConnectionStrings("QVTAG").ConnectionString)
 
         dtbMonedas = New DataTable
 
@@ -115,7 +115,7 @@ Public Class htl_edit
     Function GetIva() As DataSet
 
         Dim adpQueryIva As SqlClient.SqlDataAdapter = New SqlClient.SqlDataAdapter("SELECT * FROM dbo.QV_IVA WHERE Estatus = 1", _
-            "Data Source=dbserver.example;Initial Catalog=QVTAG;User ID=<db-user>;Password=<db-password>")
+            ConfigurationManager.ConnectionStrings("QVTAG").ConnectionString)
 
 
         Dim dtsIva As DataSet = New DataSet()
@@ -131,7 +131,7 @@ Public Class htl_edit
             ",Codigo + ' ' + Moneda AS Descripcion" & _
             " FROM QVTAG.dbo.QV_Monedas" & _
             " WHERE Id_Moneda IN (7,43)", _
-            "Data Source=dbserver.example;Initial Catalog=QVTAG;User ID=<db-user>;Password=<db-password>")
+            ConfigurationManager.ConnectionStrings("QVTAG").ConnectionString)
 
         Dim dtsMonedas As DataSet = New DataSet()
 
@@ -202,6 +202,7 @@ Public Class htl_edit
                     txtHtlEmlID_val = dtbHoteles.Rows(0)("Correo_1").ToString
                     txtHtlEml2ID_val = dtbHoteles.Rows(0)("Correo_2").ToString
 
+                    txtHtlTwitter_val = dtbHoteles.Rows(0)("Twitter").ToString
                     txtHtlWhsp_val = dtbHoteles.Rows(0)("Whatsapp").ToString
                     txtHtlInstg_val = dtbHoteles.Rows(0)("Instagram").ToString
                     txtHtlWeb_val = dtbHoteles.Rows(0)("Web").ToString
@@ -220,6 +221,7 @@ Public Class htl_edit
                     inpTelf2ID.Value = inpTelf2ID_val
                     inpEmailID.Value = txtHtlEmlID_val
                     inpEmail2ID.Value = txtHtlEml2ID_val
+                    txtHtlTwitterID.Value = txtHtlTwitter_val
                     txtHtlWhspID.Value = txtHtlWhsp_val
                     txtHtlInstgID.Value = txtHtlInstg_val
                     txtHtlWebID.Value = txtHtlWeb_val
@@ -338,7 +340,7 @@ Public Class htl_edit
                                 " WHERE Id_HtlContactos = @Id_HtlContactos"
 
                             Dim adpQueryUpdate As SqlClient.SqlDataAdapter = New SqlClient.SqlDataAdapter(updateQuery, _
-                                 "Data Source=dbserver.example;Initial Catalog=QVTAG;User ID=<db-user>;Password=<db-password>")
+                                 ConfigurationManager.ConnectionStrings("QVTAG").ConnectionString)
                             adpQueryUpdate.SelectCommand.Parameters.AddWithValue("@Activo", NewStatus)
                             adpQueryUpdate.SelectCommand.Parameters.AddWithValue("@Id_HtlContactos", id_HtlContVal)
 
@@ -386,7 +388,7 @@ Public Class htl_edit
                                 " WHERE Id_Tarifa = @Id_Tarifa"
 
                             Dim adpQueryUpdate As SqlClient.SqlDataAdapter = New SqlClient.SqlDataAdapter(updateQuery, _
-                                 "Data Source=dbserver.example;Initial Catalog=QVTAG;User ID=<db-user>;Password=<db-password>")
+                                 ConfigurationManager.ConnectionStrings("QVTAG").ConnectionString)
                             adpQueryUpdate.SelectCommand.Parameters.AddWithValue("@Activo", NewStatus)
                             adpQueryUpdate.SelectCommand.Parameters.AddWithValue("@Id_Tarifa", id_HtlCont)
 
@@ -488,7 +490,7 @@ Public Class htl_edit
                 " WHERE ID_Hoteles= @ID_Hoteles"
 
             Dim adpQueryUp_Htl As SqlClient.SqlDataAdapter = New SqlClient.SqlDataAdapter(strSQLUpt, _
-                "Data Source=dbserver.example;Initial Catalog=QVTAG;User ID=<db-user>;Password=<db-password>")
+                ConfigurationManager.ConnectionStrings("QVTAG").ConnectionString)
             With adpQueryUp_Htl.SelectCommand.Parameters
                 .AddWithValue("@Nombre", txtNombComc)
                 .AddWithValue("@Razon_Social", inpRazonSclID_val)
@@ -568,7 +570,7 @@ Public Class htl_edit
             ")"
 
             Dim adpQueryInsCont As SqlClient.SqlDataAdapter = New SqlClient.SqlDataAdapter(strSQLInsCont, _
-                "Data Source=dbserver.example;Initial Catalog=QVTAG;User ID=<db-user>;Password=<db-password>")
+                ConfigurationManager.ConnectionStrings("QVTAG").ConnectionString)
             With adpQueryInsCont.SelectCommand.Parameters
                 .AddWithValue("@Id_Hoteles", strHtlID)
                 .AddWithValue("@Nombres", txtContNwNomb_val)
@@ -632,7 +634,7 @@ Public Class htl_edit
                 "GETDATE())"
 
             Dim adpQueryInsTfa As SqlClient.SqlDataAdapter = New SqlClient.SqlDataAdapter(strSQLInsTfa, _
-                "Data Source=dbserver.example;Initial Catalog=QVTAG;User ID=<db-user>;Password=<db-password>")
+                ConfigurationManager.ConnectionStrings("QVTAG").ConnectionString)
             With adpQueryInsTfa.SelectCommand.Parameters
                 .AddWithValue("@Id_Hoteles", strHtlID)
                 .AddWithValue("@Id_Moneda", intTfaNwMda)

@@ -145,7 +145,7 @@ Public Class htl_nuevo
     End Sub
 
     Function GetIva() As DataSet
-        Dim connectionString As String = "Data Source=sqlhost.example;Initial Catalog=QVTAG;User ID=<db-user>;Password=<db-password>"
+        Dim connectionString As String = ConfigurationManager.ConnectionStrings("QVTAG").ConnectionString
         Dim Fecha As String
         Dim da As SqlDataAdapter
         da = New SqlDataAdapter("SELECT * FROM dbo.QV_IVA WHERE Estatus = 1", connectionString)
@@ -155,7 +155,7 @@ Public Class htl_nuevo
     End Function
 
     Function GetMoneda() As DataSet
-        Dim connectionString As String = "Data Source=sqlhost.example;Initial Catalog=QVTAG;User ID=<db-user>;Password=<db-password>"
+        Dim connectionString As String = ConfigurationManager.ConnectionStrings("QVTAG").ConnectionString
         Dim Fecha As String
         Dim da As SqlDataAdapter
         da = New SqlDataAdapter("SELECT *,Codigo + ' ' + Moneda AS Descripcion FROM QVTAG.dbo.QV_Monedas WHERE Id_Moneda IN (7,43)", connectionString)
@@ -165,7 +165,7 @@ Public Class htl_nuevo
     End Function
 
     Function GetAdicionales() As DataSet
-        Dim connectionString As String = "Data Source=sqlhost.example;Initial Catalog=QVTA_FV;User ID=<db-user>;Password=<db-password>"
+        Dim connectionString As String = ConfigurationManager.ConnectionStrings("QVTA_FV").ConnectionString
         Dim Fecha As String
         Dim da As SqlDataAdapter
         da = New SqlDataAdapter("SELECT * FROM QVTAG.dbo.QV_Adicionales WHERE Id_LineaProducto = 11 ORDER BY Descripcion", connectionString)
@@ -187,7 +187,7 @@ Public Class htl_nuevo
                 Me.grvContHtlID.DataSource = dt
                 Me.grvContHtlID.DataBind()
 
-                For i As Integer = 0 To grvContHtlID.Rows.Count - 1 - 1
+                For i As Integer = 0 To grvContHtlID.Rows.Count - 1
                     grvContHtlID.Rows(i).Cells(0).Text = Convert.ToString(i + 1)
                 Next
                 SetPreviousData_Contct()

@@ -151,7 +151,7 @@ Partial Public Class nuevo_htl
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
-    Protected WithEvents inpEmailID As Global.System.Web.UI.HtmlControls.HtmlInputGenericControl
+    Protected WithEvents inpEmailID As Global.System.Web.UI.HtmlControls.HtmlInputText
 
     '''<summary>
     '''inpEmail2ID control.
@@ -160,7 +160,7 @@ Partial Public Class nuevo_htl
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
-    Protected WithEvents inpEmail2ID As Global.System.Web.UI.HtmlControls.HtmlInputGenericControl
+    Protected WithEvents inpEmail2ID As Global.System.Web.UI.HtmlControls.HtmlInputText
 
     '''<summary>
     '''txtaDirccFiscID control.

@@ -276,7 +276,7 @@ Public Class nuevo_htl
     '''' Llenado de grilla en DB
     Public Function GetIva() As DataSet
         ' Fill opens the connection and closes it again when it finds it closed.
-        Dim da As New SqlClient.SqlDataAdapter("SELECT * FROM dbo.QV_IVA WHERE Estatus = 1", "Data Source=sqlserver.example;Initial Catalog=TELDEBEX;User ID=YOUR_DB_USER;Password=YOUR_DB_PASSWORD")
+        Dim da As New SqlClient.SqlDataAdapter("SELECT * FROM dbo.QV_IVA WHERE Estatus = 1", ConfigurationManager.ConnectionStrings("TELDEBEX").ConnectionString)
         Dim ds As New DataSet
         da.Fill(ds, "QV_IVA")
         Return ds
@@ -287,14 +287,14 @@ Public Class nuevo_htl
         ' Under default SQL Server settings a NULL in either yields NULL.
         Dim da As New SqlClient.SqlDataAdapter("SELECT *,Codigo + ' ' + Moneda AS Descripcion FROM " &
                                                "TELDEBEX.dbo.QV_Monedas " &
-                                               "WHERE Id_Moneda IN (7,43)", "Data Source=sqlserver.example;Initial Catalog=TELDEBEX;User ID=YOUR_DB_USER;Password=YOUR_DB_PASSWORD")
+                                               "WHERE Id_Moneda IN (7,43)", ConfigurationManager.ConnectionStrings("TELDEBEX").ConnectionString)
         Dim ds As New DataSet
         da.Fill(ds, "QV_Monedas")
         Return ds
     End Function
 
     Public Function GetAdicionales() As DataSet
-        Dim da As New SqlClient.SqlDataAdapter("SELECT * FROM TELDEBEX.dbo.QV_Adicionales WHERE Id_LineaProducto = 11 ORDER BY Descripcion", "Data Source=sqlserver.example;Initial Catalog=QVTA_FV;User ID=YOUR_DB_USER;Password=YOUR_DB_PASSWORD")
+        Dim da As New SqlClient.SqlDataAdapter("SELECT * FROM TELDEBEX.dbo.QV_Adicionales WHERE Id_LineaProducto = 11 ORDER BY Descripcion", ConfigurationManager.ConnectionStrings("QVTA_FV").ConnectionString)
         Dim ds As New DataSet
         da.Fill(ds, "QV_Adicionales")
         Return ds
@@ -326,7 +326,7 @@ Public Class nuevo_htl
                 grvTarifasID.DataBind()
 
                 ' asignar valor actual de Tabla del GridView
-                For i As Integer = 0 To grvTarifasID.Rows.Count - 1 - 1
+                For i As Integer = 0 To grvTarifasID.Rows.Count - 1
 
                     grvTarifasID.Rows(i).Cells(0).Text = Convert.ToString(i + 1)
                 Next
@@ -576,7 +576,7 @@ Public Class nuevo_htl
                 grvContactosID.DataBind()
 
                 ' asignar valor actual de Tabla del GridView
-                For i As Integer = 0 To grvContactosID.Rows.Count - 1 - 1
+                For i As Integer = 0 To grvContactosID.Rows.Count - 1
 
                     grvContactosID.Rows(i).Cells(0).Text = Convert.ToString(i + 1)
                 Next
@@ -844,7 +844,7 @@ Public Class nuevo_htl
                             ' Each row uses its own adapter and connection with no shared
                             ' transaction. If row k fails, the rows before it stay inserted and
                             ' the function returns -1.
-                            Dim da As New SqlClient.SqlDataAdapter(strConsultaTfa, "Data Source=sqlserver.example;Initial Catalog=TELDEBEX;User ID=YOUR_DB_USER;Password=YOUR_DB_PASSWORD")
+                            Dim da As New SqlClient.SqlDataAdapter(strConsultaTfa, ConfigurationManager.ConnectionStrings("TELDEBEX").ConnectionString)
                             da.SelectCommand.Parameters.AddWithValue("@Id_Hoteles", idHotel)
                             da.SelectCommand.Parameters.AddWithValue("@Nombres", inpNombres_Cont.Value)
                             da.SelectCommand.Parameters.AddWithValue("@Apellidos", inpApell_Cont.Value)
@@ -938,7 +938,7 @@ Public Class nuevo_htl
 
                             ' FechaRegistro comes from GETDATE(), the database server's clock, not
                             ' the web server's.
-                            Dim da As New SqlClient.SqlDataAdapter(strConsultaTfa, "Data Source=sqlserver.example;Initial Catalog=TELDEBEX;User ID=YOUR_DB_USER;Password=YOUR_DB_PASSWORD")
+                            Dim da As New SqlClient.SqlDataAdapter(strConsultaTfa, ConfigurationManager.ConnectionStrings("TELDEBEX").ConnectionString)
                             da.SelectCommand.Parameters.AddWithValue("@Id_Hoteles", idHotel)
                             da.SelectCommand.Parameters.AddWithValue("@Id_Moneda", lstMoneda_Tfa.SelectedValue)
                             ' Monto is sent as the input's text. Any conversion to the column type
