@@ -31,14 +31,18 @@ Public Class BorradoresTests
     Public Sub ElPostbackMuestraUnMsgBox(pagina As String, campo As String, valor As String, destino As String)
         nav.Abrir(Navegador.Perfil & pagina)
         Dim peticion As Task(Of Net.Http.HttpResponseMessage) = nav.EnviarSinEsperar(New Dictionary(Of String, String) From {{campo, valor}}, destino)
-        Dim ventana As String = ""
+        ' The request ends only when the box is closed; Return is sent until it is.
+        Dim visto As Boolean = False
         Dim limite As Date = Date.Now.AddSeconds(60)
-        While ventana = "" AndAlso Not peticion.IsCompleted AndAlso Date.Now < limite
+        While Not peticion.IsCompleted AndAlso Date.Now < limite
+            Dim ventana As String = Xdotool("search --onlyvisible --name ^FENDAFEN$").Split(ControlChars.Lf)(0)
+            If ventana <> "" Then
+                visto = True
+                Xdotool("key --window " & ventana & " Return")
+            End If
             Threading.Thread.Sleep(300)
-            ventana = Xdotool("search --onlyvisible --name ^FENDAFEN$").Split(ControlChars.Lf)(0)
         End While
-        If ventana <> "" Then Xdotool("key --window " & ventana & " Return")
-        Assert.NotEqual("", ventana)
+        Assert.True(visto, "no message box; the page answered: " & If(peticion.IsCompleted, peticion.Result.Content.ReadAsStringAsync().Result, "nothing"))
         nav.Leer(peticion.Result)
     End Sub
 

@@ -29,6 +29,10 @@ Public Class NuevoHotelTests
             {"grvTarifasID$ctl02$lstMonedaID", "7"}, {"grvTarifasID$ctl02$inpTarifaID", "120.50"}, {"grvTarifasID$ctl02$lstIva", "1"},
             {"grvTarifasID$ctl02$chkActivoID", "on"}, {"grvTarifasID$ctl03$btnAddTarifaID", "Agregar tarifa"}})
         Assert.True(nav.Html.Contains("id=""dvtarifaID"" class=""active"" style=""display:block;"""), "the rate tab stays open")
+        nav.Enviar(New Dictionary(Of String, String) From {{"grvTarifasID$ctl03$inpTarifaID", "1"}, {"grvTarifasID$ctl04$btnAddTarifaID", "Agregar tarifa"}})
+        nav.Enviar(New Dictionary(Of String, String), "grvTarifasID", "Delete$1")
+        Assert.Equal({"1", "2"}, nav.Filas("grvTarifasID").SkipLast(1).Select(Function(f) f(0)))
+        Assert.Equal("120.50", nav.Campos()("grvTarifasID$ctl02$inpTarifaID"))
 
         Dim nombre As String = Navegador.Nuevo("Hotel Nuevo")
         nav.Enviar(New Dictionary(Of String, String) From {
