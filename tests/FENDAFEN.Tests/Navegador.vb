@@ -133,11 +133,8 @@ Public Class Navegador
         Next
         Enviar(cabecera)
         Assert.True(Visible("dvAlertOkID"), "the success alert shows")
-        Dim html As String = Html
         Abrir(Perfil & "htl_list.aspx")
-        Dim id As Integer = CInt(Filas("grvHotelesID").Last(Function(f) f(1) = nombre)(0))
-        Html = html
-        Return id
+        Return CInt(Filas("grvHotelesID").Last(Function(f) f(1) = nombre)(0))
     End Function
 
     ''' <summary>The naming container of a grid row: the first data row is ctl02.</summary>
