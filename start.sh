@@ -67,6 +67,7 @@ error_log $run/nginx-error.log;
 events {}
 http {
     access_log off;
+    charset utf-8;
     client_body_temp_path $run/tmp/body;
     fastcgi_temp_path $run/tmp/fastcgi;
     proxy_temp_path $run/tmp/proxy;
