@@ -1,6 +1,6 @@
 #!/usr/bin/env bash
 # Starts FENDAFEN at http://127.0.0.1:PORT/ : the SQL Server stand-in (stubs/SqlServer), Mono's
-# FastCGI server on src/ (port N+1000) and nginx in front, with an Xvfb display for MsgBox when DISPLAY is unset.
+# FastCGI server on src/ (port N+1000) and nginx in front.
 #   ./start.sh [--port N] [--fresh]   installs what is missing, builds, starts; Ctrl-C stops
 #   ./start.sh stop                   stops what a run started
 # --fresh starts from a new database built from src/App_Data/QVTAG.sql. Logs go to .run/.
@@ -28,7 +28,7 @@ while [ $# -gt 0 ]; do
 done
 
 missing=""
-for pair in mono-devel:mono mono-fastcgi-server4:fastcgi-mono-server4 nginx-light:nginx xvfb:Xvfb xdotool:xdotool; do
+for pair in mono-devel:mono mono-fastcgi-server4:fastcgi-mono-server4 nginx-light:nginx; do
     command -v "${pair#*:}" >/dev/null 2>&1 || [ -x "/usr/sbin/${pair#*:}" ] || missing="$missing ${pair%%:*}"
 done
 if [ -n "$missing" ]; then
@@ -46,15 +46,6 @@ trap 'stop; exit 0' INT TERM
 dotnet "$root/stubs/SqlServer/bin/Debug/net10.0/SqlServer.dll" "$run/QVTAG.db" 1433 "$root/src/App_Data/QVTAG.sql" \
     >"$run/sqlserver.log" 2>&1 &
 echo $! >"$run/sqlserver.pid"
-
-if [ -z "${DISPLAY:-}" ]; then
-    rm -f "$run/display"
-    Xvfb -displayfd 3 -screen 0 1024x768x24 3>"$run/display" >"$run/xvfb.log" 2>&1 &
-    echo $! >"$run/xvfb.pid"
-    while [ ! -s "$run/display" ]; do sleep 0.2; done
-    export DISPLAY=":$(cat "$run/display")"
-fi
-echo "$DISPLAY" >"$run/display"
 
 PATH="$root/stubs/vbnc:$PATH" MONO_IOMAP=all fastcgi-mono-server4 /applications=/:"$root/src" \
     /socket=tcp:127.0.0.1:$((port + 1000)) >"$run/fastcgi.log" 2>&1 &
@@ -87,5 +78,5 @@ http {
 EOF
 PATH="$PATH:/usr/sbin" nginx -c "$run/nginx.conf" -p "$run" &
 
-echo "FENDAFEN: http://127.0.0.1:$port/app-mod/account/login.aspx (display $DISPLAY; Ctrl-C or ./start.sh stop to stop)"
+echo "FENDAFEN: http://127.0.0.1:$port/app-mod/account/login.aspx (Ctrl-C or ./start.sh stop to stop)"
 wait

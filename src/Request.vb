@@ -60,7 +60,7 @@ Public Class Request
 
     ''' <summary>
     ''' Inserts the hotel and returns its new ID_Hoteles in intIdHtlOut. The trailing arguments
-    ''' that the caller passes empty are accepted and not used.
+    ''' after strWeb that the caller passes empty are accepted and not used.
     ''' </summary>
     Public Function Registrar_Hotel(ByRef intIdHtlOut As Integer, ByVal strNombre As String, ByVal strRazonSocial As String,
                                     ByVal strRif As String, ByVal strDirccFisica As String, ByVal strDirccFiscal As String,
@@ -68,12 +68,12 @@ Public Class Request
                                     ByVal strFacebook As String, ByVal strTwitter As String, ByVal strInstg As String,
                                     ByVal strWhtsp As String, ByVal intCreadoPor As Integer, ByVal bitActivo As Boolean,
                                     ByVal strTelf2 As String, ByVal strEmail2 As String, ByVal bitNacional As Boolean,
-                                    ByVal ParamArray objNoUsados() As Object) As Integer
+                                    ByVal strWeb As String, ByVal ParamArray objNoUsados() As Object) As Integer
         Dim strInsert As String = "INSERT INTO dbo.QV_ListadoHoteles" &
             "(Nombre, Razon_Social, Rif, DireccionFisica, DireccionFiscal, Id_CiudadHtl, Telefono1, Correo_1, Facebook" &
-            ", Twitter, Instagram, Whatsapp, CreadoPor, Activo, Telefono2, Correo_2, Nacional, Fecha_Registro)" &
+            ", Twitter, Instagram, Whatsapp, CreadoPor, Activo, Telefono2, Correo_2, Nacional, Web, Fecha_Registro)" &
             " VALUES(@Nombre, @Razon_Social, @Rif, @DireccionFisica, @DireccionFiscal, @Id_CiudadHtl, @Telefono1, @Correo_1" &
-            ", @Facebook, @Twitter, @Instagram, @Whatsapp, @CreadoPor, @Activo, @Telefono2, @Correo_2, @Nacional, GETDATE());" &
+            ", @Facebook, @Twitter, @Instagram, @Whatsapp, @CreadoPor, @Activo, @Telefono2, @Correo_2, @Nacional, @Web, GETDATE());" &
             " SELECT SCOPE_IDENTITY() AS ID_Hoteles"
 
         Dim da As New SqlClient.SqlDataAdapter(strInsert, strConexion)
@@ -95,6 +95,7 @@ Public Class Request
             .AddWithValue("@Telefono2", strTelf2)
             .AddWithValue("@Correo_2", strEmail2)
             .AddWithValue("@Nacional", bitNacional)
+            .AddWithValue("@Web", strWeb)
         End With
         ' A string left as Nothing is stored as NULL.
         For Each prm As SqlClient.SqlParameter In da.SelectCommand.Parameters

@@ -8,7 +8,7 @@ Public Class blank
     End Sub
 
     Private Sub Button1_Click(sender As Object, e As System.EventArgs) Handles Button1.Click
-        MsgBox("test")
+        ClientScript.RegisterStartupScript(Me.GetType(), "MsgBox", "alert('test');", True)
     End Sub
 
     ''' <summary>

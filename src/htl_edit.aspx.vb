@@ -234,7 +234,9 @@ Public Class htl_edit
                 End If
             End If
         Catch ex As Exception
-
+            ' A hotel that cannot be loaded shows the error alert, and its blank form cannot be saved.
+            dvAlertErrID.Visible = True
+            lnkActHtlID.Visible = False
         End Try
     End Sub
     Sub Info_ContactosxHotel()

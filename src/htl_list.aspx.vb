@@ -60,6 +60,8 @@ Public Class htl_list
             End If
         Catch ex As Exception
             Me.grvHotelesID.EmptyDataText = "No hay Datos"
+            Me.grvHotelesID.DataSource = New DataTable
+            Me.grvHotelesID.DataBind()
         End Try
     End Sub
 

@@ -205,7 +205,7 @@ Public Class htl_nuevo
 
 
     Protected Sub Button1_Click(sender As Object, e As EventArgs)
-        MsgBox("hola")
+        ClientScript.RegisterStartupScript(Me.GetType(), "MsgBox", "alert('hola');", True)
     End Sub
 
     Protected Sub grvTarifasID_RowCommand(sender As Object, e As GridViewCommandEventArgs)

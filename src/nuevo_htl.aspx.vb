@@ -675,7 +675,8 @@ Public Class nuevo_htl
 
     ''' <summary>
     ''' Saves the header through objRequest, then the contact and rate rows against intIdHtlOut,
-    ''' then resets the form. Any exception shows the error alert and leaves the form as entered.
+    ''' then resets the form. Any exception, or a contact or rate row that fails, shows the error
+    ''' alert and leaves the form as entered.
     ''' </summary>
     Public Sub Registrar_Hotel()
         Dim intResult As Integer = 0
@@ -716,6 +717,8 @@ Public Class nuevo_htl
             strTelf = inpTelfID.Value
             strEmail = inpEmailID.Value
             strTwitter = inpHtlTwtID.Value
+            strFacebook = inpHtlFacbID.Value
+            strWeb = inpHtlWebID.Value
             strInstg = inpHtlInstgID.Value
             strWhtsp = inpHtlWtspID.Value
             ' A missing _ssUserId makes ToString throw, and the save ends in the error alert.
@@ -745,7 +748,7 @@ Public Class nuevo_htl
                                                         strTelf2,
                                                         strEmail2,
                                                         bitTipoHtl,
-                                                        Nothing,
+                                                        strWeb,
                                                         Nothing,
                                                         Nothing,
                                                         Nothing,
@@ -764,10 +767,13 @@ Public Class nuevo_htl
                 dvAlertErrID.Visible = True
                 dvAlertOkID.Visible = False
             Else
-                ' Both loaders skip everything unless intIdHtlOut is above 0. Their -1 results are
-                ' not checked, so the success alert depends only on intResult.
-                Cargar_Contactos(intIdHtlOut)
-                Cargar_Tarifas(intIdHtlOut)
+                ' Both loaders skip everything unless intIdHtlOut is above 0. A -1 from either shows
+                ' the error alert and keeps the entered form.
+                If Cargar_Contactos(intIdHtlOut) < 0 Or Cargar_Tarifas(intIdHtlOut) < 0 Then
+                    dvAlertErrID.Visible = True
+                    dvAlertOkID.Visible = False
+                    Exit Sub
+                End If
 
                 ' Must run after Cargar_Contactos and Cargar_Tarifas. It rebuilds both grids with
                 ' a single empty row and overwrites the ViewState tables, so calling it first

@@ -1,5 +1,3 @@
-Imports System.Diagnostics
-Imports System.IO
 Imports Xunit
 
 ''' <summary>Job 7: the draft pages as written.</summary>
@@ -25,25 +23,13 @@ Public Class BorradoresTests
     End Sub
 
     <Theory>
-    <InlineData("Test1.aspx", "DropDownList1", "dos", "DropDownList1")>
-    <InlineData("blank.aspx", "Button1", "Button1", "")>
-    <InlineData("htl_nuevo.aspx", "Button1", "Button1", "")>
-    Public Sub ElPostbackMuestraUnMsgBox(pagina As String, campo As String, valor As String, destino As String)
+    <InlineData("Test1.aspx", "DropDownList1", "dos", "DropDownList1", "alert(""dos"");")>
+    <InlineData("blank.aspx", "Button1", "Button1", "", "alert('test');")>
+    <InlineData("htl_nuevo.aspx", "Button1", "Button1", "", "alert('hola');")>
+    Public Sub ElPostbackMuestraUnAlert(pagina As String, campo As String, valor As String, destino As String, alerta As String)
         nav.Abrir(Navegador.Perfil & pagina)
-        Dim peticion As Task(Of Net.Http.HttpResponseMessage) = nav.EnviarSinEsperar(New Dictionary(Of String, String) From {{campo, valor}}, destino)
-        ' The request ends only when the box is closed; Return is sent until it is.
-        Dim visto As Boolean = False
-        Dim limite As Date = Date.Now.AddSeconds(60)
-        While Not peticion.IsCompleted AndAlso Date.Now < limite
-            Dim ventana As String = Xdotool("search --onlyvisible --name ^FENDAFEN$").Split(ControlChars.Lf)(0)
-            If ventana <> "" Then
-                visto = True
-                Xdotool("key --window " & ventana & " Return")
-            End If
-            Threading.Thread.Sleep(300)
-        End While
-        Assert.True(visto, "no message box; the page answered: " & If(peticion.IsCompleted, peticion.Result.Content.ReadAsStringAsync().Result, "nothing"))
-        nav.Leer(peticion.Result)
+        nav.Enviar(New Dictionary(Of String, String) From {{campo, valor}}, destino)
+        Assert.Contains(alerta, nav.Html)
     End Sub
 
     <Fact>
@@ -54,15 +40,4 @@ Public Class BorradoresTests
             Assert.Contains("<select name=""" & lista & """", nav.Html)
         Next
     End Sub
-
-    ''' <summary>Runs xdotool on the site's display, which start.sh writes down.</summary>
-    Private Shared Function Xdotool(argumentos As String) As String
-        Dim inicio As New ProcessStartInfo("xdotool", argumentos) With {.RedirectStandardOutput = True, .RedirectStandardError = True}
-        inicio.Environment("DISPLAY") = File.ReadAllText(Path.Combine(Navegador.CarpetaRun(), "display")).Trim()
-        Using proceso As Process = Process.Start(inicio)
-            Dim salida As String = proceso.StandardOutput.ReadToEnd()
-            proceso.WaitForExit()
-            Return salida.Trim()
-        End Using
-    End Function
 End Class

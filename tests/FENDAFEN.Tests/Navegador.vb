@@ -4,7 +4,7 @@ Imports System.Net.Http
 Imports System.Text.RegularExpressions
 Imports Xunit
 
-' The MsgBox tests share the site's one display, so the tests run one at a time.
+' ReglasTests writes into the site's database file, so the tests run one at a time.
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
 ''' <summary>
@@ -24,10 +24,6 @@ Public Class Navegador
 
     ''' <summary>Posts the form back; destino and argumento are the __doPostBack target and argument.</summary>
     Public Function Enviar(valores As Dictionary(Of String, String), Optional destino As String = "", Optional argumento As String = "", Optional quitar As String() = Nothing) As String
-        Return Leer(EnviarSinEsperar(valores, destino, argumento, quitar).Result)
-    End Function
-
-    Public Function EnviarSinEsperar(valores As Dictionary(Of String, String), Optional destino As String = "", Optional argumento As String = "", Optional quitar As String() = Nothing) As Task(Of HttpResponseMessage)
         Dim formulario As Dictionary(Of String, String) = Campos()
         formulario("__EVENTTARGET") = destino
         formulario("__EVENTARGUMENT") = argumento
@@ -37,10 +33,10 @@ Public Class Navegador
         For Each kv As KeyValuePair(Of String, String) In valores
             formulario(kv.Key) = kv.Value
         Next
-        Return cliente.PostAsync(Url, New FormUrlEncodedContent(formulario))
+        Return Leer(cliente.PostAsync(Url, New FormUrlEncodedContent(formulario)).Result)
     End Function
 
-    Public Function Leer(respuesta As HttpResponseMessage) As String
+    Private Function Leer(respuesta As HttpResponseMessage) As String
         Url = respuesta.RequestMessage.RequestUri.ToString()
         Html = respuesta.Content.ReadAsStringAsync().Result
         Assert.True(respuesta.IsSuccessStatusCode, Html)
@@ -146,7 +142,7 @@ Public Class Navegador
         Return prefijo & " " & Guid.NewGuid().ToString("N").Substring(0, 8)
     End Function
 
-    ''' <summary>The folder that start.sh keeps its database, logs and display number in.</summary>
+    ''' <summary>The folder that start.sh keeps its database and logs in.</summary>
     Public Shared Function CarpetaRun() As String
         Dim dir As String = AppContext.BaseDirectory
         While Not File.Exists(Path.Combine(dir, "start.sh"))

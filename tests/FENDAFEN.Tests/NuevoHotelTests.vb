@@ -1,3 +1,5 @@
+Imports System.IO
+Imports Microsoft.Data.Sqlite
 Imports Xunit
 
 ''' <summary>Job 5: nuevo_htl registers a hotel with its contacts and rates.</summary>
@@ -37,7 +39,8 @@ Public Class NuevoHotelTests
         Dim nombre As String = Navegador.Nuevo("Hotel Nuevo")
         nav.Enviar(New Dictionary(Of String, String) From {
             {"grvTarifasID$ctl03$lstMonedaID", "43"}, {"grvTarifasID$ctl03$inpTarifaID", "3000"}, {"grvTarifasID$ctl03$lstIva", "2"},
-            {"inpNombComclID", nombre}, {"inpRazonSclID", "Nuevo C.A."}, {"inpRifID", "987"}, {"lstCiudadID", "5"}, {"btnRegHtlID", ""}})
+            {"inpNombComclID", nombre}, {"inpRazonSclID", "Nuevo C.A."}, {"inpRifID", "987"}, {"lstCiudadID", "5"},
+            {"inpHtlFacbID", "fb.com/nuevo"}, {"inpHtlWebID", "www.nuevo.example"}, {"btnRegHtlID", ""}})
         Assert.True(nav.Visible("dvAlertOkID"))
         Assert.False(nav.Visible("dvAlertErrID"))
         Assert.Equal("", nav.Campos()("inpNombComclID"))
@@ -50,15 +53,30 @@ Public Class NuevoHotelTests
         Assert.Equal("J987", nav.Texto("txtHtlRifID"))
         Assert.Equal({"Ana|Activo", "Berta|Inactivo"}, nav.Filas("grvContxHtlID").Select(Function(f) f(1) & "|" & f(6)))
         Assert.Equal({"USD|120.50|16.00|Activo", "VES|3000.00|8.00|Inactivo"}, nav.Filas("grvTarifaxHtl").Select(Function(f) String.Join("|", f.Skip(1).Take(4))))
+
+        ' No page shows Facebook, so both social fields are read from the database.
+        Using db As New SqliteConnection("Data Source=" & Path.Combine(Navegador.CarpetaRun(), "QVTAG.db"))
+            db.Open()
+            Using cmd As SqliteCommand = db.CreateCommand()
+                cmd.CommandText = "SELECT Facebook || '|' || Web FROM QV_ListadoHoteles WHERE ID_Hoteles = @id"
+                cmd.Parameters.AddWithValue("@id", CInt(id))
+                Assert.Equal("fb.com/nuevo|www.nuevo.example", CStr(cmd.ExecuteScalar()))
+            End Using
+        End Using
     End Sub
 
     <Fact>
-    Public Sub TarifaSinMonto_SeDejaFuera()
+    Public Sub TarifaSinMonto_MuestraElErrorYConservaElFormulario()
         nav.IniciarSesion()
-        Dim id As Integer = nav.RegistrarHotel(Navegador.Nuevo("Hotel Sin Monto"), "1", "1", {("Ana", True)}, {("7", "", "1", True)})
-        nav.Abrir(Navegador.Perfil & "htl_detalle.aspx?id=" & id)
-        Assert.Single(nav.Filas("grvContxHtlID"))
-        Assert.Empty(nav.Filas("grvTarifaxHtl"))
+        nav.Abrir(Navegador.Perfil & "nuevo_htl.aspx")
+        Dim nombre As String = Navegador.Nuevo("Hotel Sin Monto")
+        nav.Enviar(New Dictionary(Of String, String) From {
+            {"grvContactosID$ctl02$inpContNombresID", "Ana"}, {"grvTarifasID$ctl02$lstMonedaID", "7"}, {"grvTarifasID$ctl02$inpTarifaID", ""},
+            {"grvTarifasID$ctl02$lstIva", "1"}, {"inpNombComclID", nombre}, {"inpRifID", "1"}, {"lstCiudadID", "1"}, {"btnRegHtlID", ""}})
+        Assert.True(nav.Visible("dvAlertErrID"))
+        Assert.False(nav.Visible("dvAlertOkID"))
+        Assert.Equal(nombre, nav.Campos()("inpNombComclID"))
+        Assert.Equal("Ana", nav.Campos()("grvContactosID$ctl02$inpContNombresID"))
     End Sub
 
     <Fact>

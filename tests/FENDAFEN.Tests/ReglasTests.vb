@@ -7,7 +7,7 @@ Public Class ReglasTests
     Private ReadOnly nav As New Navegador()
 
     <Fact>
-    Public Sub EstatusNulo_SeMuestraSinClasificar()
+    Public Sub EstatusNulo_SeMuestraSinClasificar_YNoSeEdita()
         Dim nombre As String = Navegador.Nuevo("Hotel Nulo")
         Dim id As Long
         Using db As New SqliteConnection("Data Source=" & Path.Combine(Navegador.CarpetaRun(), "QVTAG.db"))
@@ -31,5 +31,10 @@ Public Class ReglasTests
         nav.Abrir(Navegador.Perfil & "htl_detalle.aspx?id=" & id)
         Assert.Equal("s/c", nav.Filas("grvContxHtlID").Single()(6))
         Assert.Equal("s/c", nav.Filas("grvTarifaxHtl").Single()(4))
+
+        ' htl_edit cannot load the NULL flags: it shows its error alert and offers no save.
+        nav.Abrir(Navegador.Perfil & "htl_edit.aspx?id=" & id)
+        Assert.True(nav.Visible("dvAlertErrID"))
+        Assert.False(nav.Visible("lnkActHtlID"))
     End Sub
 End Class

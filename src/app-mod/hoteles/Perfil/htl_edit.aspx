@@ -15,7 +15,7 @@
         <a id="lnkActHtlID" runat="server" href="#">Guardar</a>
         <a id="lnkCanclrHtlID" runat="server" href="#">Cancelar</a>
         <div id="dvAlertOkID" runat="server" class="alert-ok">Hotel actualizado.</div>
-        <div id="dvAlertErrID" runat="server" class="alert-error">No se pudo actualizar el hotel.</div>
+        <div id="dvAlertErrID" runat="server" class="alert-error">No se pudo cargar o actualizar el hotel.</div>
         <div>
             Razón social: <input type="text" id="inpRazonSclID" runat="server" /><br />
             Nombre comercial: <input type="text" id="inpNombComclID" runat="server" /><br />

@@ -22,7 +22,7 @@
         <uc:ctr_mnLft ID="ctrMnLftID" runat="server" />
         <h1>Nuevo hotel</h1>
         <div id="dvAlertOkID" runat="server" class="alert-ok">Hotel registrado.</div>
-        <div id="dvAlertErrID" runat="server" class="alert-error">No se pudo registrar el hotel.</div>
+        <div id="dvAlertErrID" runat="server" class="alert-error">No se pudo registrar el hotel con todos sus contactos y tarifas.</div>
         <ul class="tabs">
             <li><a id="lnkGnralID" runat="server" href="#" onclick="return verTab('dvgeneralID');">General</a></li>
             <li><a id="lnkrrssID" runat="server" href="#" onclick="return verTab('dvsociallinkID');">Redes sociales</a></li>
