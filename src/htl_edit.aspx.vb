@@ -373,7 +373,7 @@ Public Class htl_edit
                 If dt.Rows.Count > 0 Then
 
                     For z As Integer = 1 To dt.Rows.Count
-                        Dim id_HtlCont As Integer = CInt(CStr(grvTfaxHtlID.Rows(i).Cells(0).Text))
+                        Dim id_HtlTfa As Integer = CInt(CStr(grvTfaxHtlID.Rows(i).Cells(0).Text))
 
                         Dim selectChkTfa As CheckBox = DirectCast(grvTfaxHtlID.Rows(i).Cells(4).FindControl("chkTfaActivoID"), CheckBox)
 
@@ -383,7 +383,7 @@ Public Class htl_edit
                             NewStatus = 0
                         End If
 
-                        If id_HtlCont > 0 Then
+                        If id_HtlTfa > 0 Then
 
                             updateQuery = "UPDATE dbo.QV_HtlTarifa" & _
                                 " SET Activo= @Activo" & _
@@ -392,7 +392,7 @@ Public Class htl_edit
                             Dim adpQueryUpdate As SqlClient.SqlDataAdapter = New SqlClient.SqlDataAdapter(updateQuery, _
                                  ConfigurationManager.ConnectionStrings("QVTAG").ConnectionString)
                             adpQueryUpdate.SelectCommand.Parameters.AddWithValue("@Activo", NewStatus)
-                            adpQueryUpdate.SelectCommand.Parameters.AddWithValue("@Id_Tarifa", id_HtlCont)
+                            adpQueryUpdate.SelectCommand.Parameters.AddWithValue("@Id_Tarifa", id_HtlTfa)
 
                             Dim dtsUpdate As DataTable = New DataTable
 

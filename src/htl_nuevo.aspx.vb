@@ -91,19 +91,19 @@ Public Class htl_nuevo
             Dim dt As DataTable = DirectCast(ViewState("CurrentTable"), DataTable)
             If dt.Rows.Count > 0 Then
                 For i As Integer = 0 To dt.Rows.Count - 1
-                    Dim TxtInpContNombre As HtmlControls.HtmlInputText = DirectCast(grvContHtlID.Rows(XRowData).Cells(1).FindControl("inpContNameID"), HtmlControls.HtmlInputText)
-                    Dim TxtInpContApell As HtmlControls.HtmlInputText = DirectCast(grvContHtlID.Rows(XRowData).Cells(2).FindControl("inpContApellID"), HtmlControls.HtmlInputText)
-                    Dim TxtInpContCargo As HtmlControls.HtmlInputText = DirectCast(grvContHtlID.Rows(XRowData).Cells(3).FindControl("inpContCiID"), HtmlControls.HtmlInputText)
-                    Dim TxtInpContPuesto As HtmlControls.HtmlInputText = DirectCast(grvContHtlID.Rows(XRowData).Cells(4).FindControl("inpContCargoID"), HtmlControls.HtmlInputText)
-                    Dim TxtInpContEmail As HtmlControls.HtmlInputText = DirectCast(grvContHtlID.Rows(XRowData).Cells(5).FindControl("inpContEmailID"), HtmlControls.HtmlInputText)
-                    Dim TxtInpContTelef As HtmlControls.HtmlInputText = DirectCast(grvContHtlID.Rows(XRowData).Cells(6).FindControl("inpContTelfID"), HtmlControls.HtmlInputText)
+                    Dim txtInpContName As HtmlControls.HtmlInputText = DirectCast(grvContHtlID.Rows(XRowData).Cells(1).FindControl("inpContNameID"), HtmlControls.HtmlInputText)
+                    Dim txtInpContApell As HtmlControls.HtmlInputText = DirectCast(grvContHtlID.Rows(XRowData).Cells(2).FindControl("inpContApellID"), HtmlControls.HtmlInputText)
+                    Dim txtInpContCI As HtmlControls.HtmlInputText = DirectCast(grvContHtlID.Rows(XRowData).Cells(3).FindControl("inpContCiID"), HtmlControls.HtmlInputText)
+                    Dim txtInpContCargo As HtmlControls.HtmlInputText = DirectCast(grvContHtlID.Rows(XRowData).Cells(4).FindControl("inpContCargoID"), HtmlControls.HtmlInputText)
+                    Dim txtInpContEmail As HtmlControls.HtmlInputText = DirectCast(grvContHtlID.Rows(XRowData).Cells(5).FindControl("inpContEmailID"), HtmlControls.HtmlInputText)
+                    Dim txtInpContTelf As HtmlControls.HtmlInputText = DirectCast(grvContHtlID.Rows(XRowData).Cells(6).FindControl("inpContTelfID"), HtmlControls.HtmlInputText)
 
-                    TxtInpContNombre.Value = dt.Rows(i)("Col1").ToString()
-                    TxtInpContApell.Value = dt.Rows(i)("Col2").ToString()
-                    TxtInpContCargo.Value = dt.Rows(i)("Col3").ToString()
-                    TxtInpContPuesto.Value = dt.Rows(i)("Col4").ToString()
-                    TxtInpContEmail.Value = dt.Rows(i)("Col5").ToString()
-                    TxtInpContTelef.Value = dt.Rows(i)("Col6").ToString()
+                    txtInpContName.Value = dt.Rows(i)("Col1").ToString()
+                    txtInpContApell.Value = dt.Rows(i)("Col2").ToString()
+                    txtInpContCI.Value = dt.Rows(i)("Col3").ToString()
+                    txtInpContCargo.Value = dt.Rows(i)("Col4").ToString()
+                    txtInpContEmail.Value = dt.Rows(i)("Col5").ToString()
+                    txtInpContTelf.Value = dt.Rows(i)("Col6").ToString()
 
                     XRowData += 1
                 Next

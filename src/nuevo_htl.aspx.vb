@@ -803,13 +803,13 @@ Public Class nuevo_htl
         Dim strErrorJS As String = String.Empty
         Dim intIdDestinoGrid As Integer = 0
         Dim idTarifa As Integer = 0
-        Dim intIdContacto As Integer = 0
+        Dim LngRow_Cont As Integer = 0
         ' This is read before the Try, so a missing session user id throws out of this function to
         ' the catch in Registrar_Hotel.
         Dim intcreadoPor As Integer = CInt(Session("_ssUserId").ToString())
 
         Dim bitContactoActivo As Integer = 0
-        Dim strConsultaTfa As String = Nothing
+        Dim strConsultaCont As String = Nothing
 
         Try
             If idHotel > 0 Then
@@ -827,12 +827,12 @@ Public Class nuevo_htl
                         ' Construir en memoria una tabla DB, esto para que trabaje 1:n
                         For r As Integer = 1 To dtCurrentTable_Cont.Rows.Count
                             'Declarar Controles de Aplicación Usuario
-                            Dim inpNombres_Cont As HtmlInputText = CType(grvContactosID.Rows(intIdContacto).Cells(1).FindControl("inpContNombresID"), HtmlInputText)
-                            Dim inpApell_Cont As HtmlInputText = CType(grvContactosID.Rows(intIdContacto).Cells(2).FindControl("inpContApellID"), HtmlInputText)
-                            Dim inpTelf_Cont As HtmlInputText = CType(grvContactosID.Rows(intIdContacto).Cells(3).FindControl("inpContTelfID"), HtmlInputText)
-                            Dim inpEmail_Cont As HtmlInputText = CType(grvContactosID.Rows(intIdContacto).Cells(4).FindControl("inpContEmailID"), HtmlInputText)
-                            Dim inpCargo_Cont As HtmlInputText = CType(grvContactosID.Rows(intIdContacto).Cells(5).FindControl("inpContCargoID"), HtmlInputText)
-                            Dim chkActivo_Cont As HtmlInputCheckBox = CType(grvContactosID.Rows(intIdContacto).Cells(6).FindControl("chkActivoID"), HtmlInputCheckBox)
+                            Dim inpNombres_Cont As HtmlInputText = CType(grvContactosID.Rows(LngRow_Cont).Cells(1).FindControl("inpContNombresID"), HtmlInputText)
+                            Dim inpApell_Cont As HtmlInputText = CType(grvContactosID.Rows(LngRow_Cont).Cells(2).FindControl("inpContApellID"), HtmlInputText)
+                            Dim inpTelf_Cont As HtmlInputText = CType(grvContactosID.Rows(LngRow_Cont).Cells(3).FindControl("inpContTelfID"), HtmlInputText)
+                            Dim inpEmail_Cont As HtmlInputText = CType(grvContactosID.Rows(LngRow_Cont).Cells(4).FindControl("inpContEmailID"), HtmlInputText)
+                            Dim inpCargo_Cont As HtmlInputText = CType(grvContactosID.Rows(LngRow_Cont).Cells(5).FindControl("inpContCargoID"), HtmlInputText)
+                            Dim chkActivo_Cont As HtmlInputCheckBox = CType(grvContactosID.Rows(LngRow_Cont).Cells(6).FindControl("chkActivoID"), HtmlInputCheckBox)
 
 
                             ' Activo is sent as 1 or 0.
@@ -843,14 +843,14 @@ Public Class nuevo_htl
                             End If
 
                             ' Ejecutar Procedimiento de Registro Contacto
-                            strConsultaTfa = "INSERT INTO [TELDEBEX].[dbo].[QV_HtlContactos]" &
+                            strConsultaCont = "INSERT INTO [TELDEBEX].[dbo].[QV_HtlContactos]" &
                                             "([Id_Hoteles],[Nombres],[Apellidos],[Telefono],[Email],[Cargo],[Registro],[Activo])" &
                                             "VALUES(@Id_Hoteles,@Nombres,@Apellidos,@Telefono,@Email,@Cargo,@Registro,@Activo)"
 
                             ' Each row uses its own adapter and connection with no shared
                             ' transaction. If row k fails, the rows before it stay inserted and
                             ' the function returns -1.
-                            Dim da As New SqlClient.SqlDataAdapter(strConsultaTfa, ConfigurationManager.ConnectionStrings("TELDEBEX").ConnectionString)
+                            Dim da As New SqlClient.SqlDataAdapter(strConsultaCont, ConfigurationManager.ConnectionStrings("TELDEBEX").ConnectionString)
                             da.SelectCommand.Parameters.AddWithValue("@Id_Hoteles", idHotel)
                             da.SelectCommand.Parameters.AddWithValue("@Nombres", inpNombres_Cont.Value)
                             da.SelectCommand.Parameters.AddWithValue("@Apellidos", inpApell_Cont.Value)
@@ -864,8 +864,7 @@ Public Class nuevo_htl
                             ' back, so the table stays empty.
                             da.Fill(ds)
 
-                            ' intIdContacto is used as the grid row index here.
-                            intIdContacto += 1
+                            LngRow_Cont += 1
 
                         Next
 
@@ -900,7 +899,7 @@ Public Class nuevo_htl
         Dim intCantRegistChkGrilla As Integer = 0
         Dim strErrorJS As String = String.Empty
 
-        Dim intIdHabGrid As Integer = 0
+        Dim LngRow_Tfa As Integer = 0
         Dim idTarifa As Integer = 0
         ' Read before the Try, like in Cargar_Contactos, so a missing session user id reaches the
         ' caller's catch.
@@ -925,11 +924,11 @@ Public Class nuevo_htl
                         ' Construir en memoria una tabla DB, esto para que trabaje 1:n
                         For r As Integer = 1 To dtCurrentTable_Tfa.Rows.Count
                             'Declarar Controles de Aplicación Usuario
-                            Dim lstMoneda_Tfa As DropDownList = CType(grvTarifasID.Rows(intIdHabGrid).Cells(1).FindControl("lstMonedaID"), DropDownList)
-                            Dim inpTarifa_Tfa As HtmlInputText = CType(grvTarifasID.Rows(intIdHabGrid).Cells(2).FindControl("inpTarifaID"), HtmlInputText)
-                            Dim lstIva_Tfa As DropDownList = CType(grvTarifasID.Rows(intIdHabGrid).Cells(3).FindControl("lstIva"), DropDownList)
-                            Dim inpNotaTar_Tfa As HtmlTextArea = CType(grvTarifasID.Rows(intIdHabGrid).Cells(4).FindControl("inpNotaTarifaID"), HtmlTextArea)
-                            Dim chkActivo_Tfa As HtmlInputCheckBox = CType(grvTarifasID.Rows(intIdHabGrid).Cells(5).FindControl("chkActivoID"), HtmlInputCheckBox)
+                            Dim lstMoneda_Tfa As DropDownList = CType(grvTarifasID.Rows(LngRow_Tfa).Cells(1).FindControl("lstMonedaID"), DropDownList)
+                            Dim inpTarifa_Tfa As HtmlInputText = CType(grvTarifasID.Rows(LngRow_Tfa).Cells(2).FindControl("inpTarifaID"), HtmlInputText)
+                            Dim lstIva_Tfa As DropDownList = CType(grvTarifasID.Rows(LngRow_Tfa).Cells(3).FindControl("lstIva"), DropDownList)
+                            Dim inpNotaTar_Tfa As HtmlTextArea = CType(grvTarifasID.Rows(LngRow_Tfa).Cells(4).FindControl("inpNotaTarifaID"), HtmlTextArea)
+                            Dim chkActivo_Tfa As HtmlInputCheckBox = CType(grvTarifasID.Rows(LngRow_Tfa).Cells(5).FindControl("chkActivoID"), HtmlInputCheckBox)
 
                             If chkActivo_Tfa.Checked = True Then
                                 bitTarifaActivo = 1
@@ -958,7 +957,7 @@ Public Class nuevo_htl
                             Dim ds As New DataTable
                             da.Fill(ds)
 
-                            intIdHabGrid += 1
+                            LngRow_Tfa += 1
 
                         Next
 

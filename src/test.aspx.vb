@@ -95,12 +95,12 @@ Public Class test
                     ' Grid row rowIndex must match table row i - 1. Both follow the order the
                     ' table was bound in, and a grid with fewer rows than the table makes
                     ' Rows(rowIndex) throw.
-                    Dim box7 As HtmlInputText = CType(grvContHtlID.Rows(rowIndex).Cells(1).FindControl("inpContNameID"), HtmlInputText)
-                    Dim box1 As HtmlInputText = CType(grvContHtlID.Rows(rowIndex).Cells(2).FindControl("inpContApellID"), HtmlInputText)
-                    Dim box3 As HtmlInputText = CType(grvContHtlID.Rows(rowIndex).Cells(3).FindControl("inpContCiID"), HtmlInputText)
-                    Dim box2 As HtmlInputText = CType(grvContHtlID.Rows(rowIndex).Cells(4).FindControl("inpContCargoID"), HtmlInputText)
-                    Dim box4 As HtmlInputText = CType(grvContHtlID.Rows(rowIndex).Cells(5).FindControl("inpContEmailID"), HtmlInputText)
-                    Dim box5 As HtmlInputText = CType(grvContHtlID.Rows(rowIndex).Cells(6).FindControl("inpContTelfID"), HtmlInputText)
+                    Dim txtInpContName As HtmlInputText = CType(grvContHtlID.Rows(rowIndex).Cells(1).FindControl("inpContNameID"), HtmlInputText)
+                    Dim txtInpContApell As HtmlInputText = CType(grvContHtlID.Rows(rowIndex).Cells(2).FindControl("inpContApellID"), HtmlInputText)
+                    Dim txtInpContCI As HtmlInputText = CType(grvContHtlID.Rows(rowIndex).Cells(3).FindControl("inpContCiID"), HtmlInputText)
+                    Dim txtInpContCargo As HtmlInputText = CType(grvContHtlID.Rows(rowIndex).Cells(4).FindControl("inpContCargoID"), HtmlInputText)
+                    Dim txtInpContEmail As HtmlInputText = CType(grvContHtlID.Rows(rowIndex).Cells(5).FindControl("inpContEmailID"), HtmlInputText)
+                    Dim txtInpContTelf As HtmlInputText = CType(grvContHtlID.Rows(rowIndex).Cells(6).FindControl("inpContTelfID"), HtmlInputText)
 
                     'Agregando fila al GridView
                     drCurrentRow = dtCurrentTable.NewRow()
@@ -111,12 +111,12 @@ Public Class test
                     ' Col2, inpContCiID to Col3, inpContCargoID to Col4, inpContEmailID to Col5
                     ' and inpContTelfID to Col6. The same mapping must hold in
                     ' SetPreviousData_Contct and SetRowData_Contct.
-                    dtCurrentTable.Rows(i - 1)("Col1") = box7.Value
-                    dtCurrentTable.Rows(i - 1)("Col2") = box1.Value
-                    dtCurrentTable.Rows(i - 1)("Col3") = box3.Value
-                    dtCurrentTable.Rows(i - 1)("Col4") = box2.Value
-                    dtCurrentTable.Rows(i - 1)("Col5") = box4.Value
-                    dtCurrentTable.Rows(i - 1)("Col6") = box5.Value
+                    dtCurrentTable.Rows(i - 1)("Col1") = txtInpContName.Value
+                    dtCurrentTable.Rows(i - 1)("Col2") = txtInpContApell.Value
+                    dtCurrentTable.Rows(i - 1)("Col3") = txtInpContCI.Value
+                    dtCurrentTable.Rows(i - 1)("Col4") = txtInpContCargo.Value
+                    dtCurrentTable.Rows(i - 1)("Col5") = txtInpContEmail.Value
+                    dtCurrentTable.Rows(i - 1)("Col6") = txtInpContTelf.Value
                     rowIndex += 1
                 Next
                 'Agregar nueva fila al objeto
@@ -150,19 +150,19 @@ Public Class test
                 For i As Integer = 0 To (dt.Rows.Count - 1)
 
                     'extraemos los valores de cada fila y lo almacenamos en el gridview.
-                    Dim box7 As HtmlInputText = CType(grvContHtlID.Rows(rowIndex).Cells(1).FindControl("inpContNameID"), HtmlInputText)
-                    Dim box1 As HtmlInputText = CType(grvContHtlID.Rows(rowIndex).Cells(2).FindControl("inpContApellID"), HtmlInputText)
-                    Dim box3 As HtmlInputText = CType(grvContHtlID.Rows(rowIndex).Cells(3).FindControl("inpContCiID"), HtmlInputText)
-                    Dim box2 As HtmlInputText = CType(grvContHtlID.Rows(rowIndex).Cells(4).FindControl("inpContCargoID"), HtmlInputText)
-                    Dim box4 As HtmlInputText = CType(grvContHtlID.Rows(rowIndex).Cells(5).FindControl("inpContEmailID"), HtmlInputText)
-                    Dim box5 As HtmlInputText = CType(grvContHtlID.Rows(rowIndex).Cells(6).FindControl("inpContTelfID"), HtmlInputText)
+                    Dim txtInpContName As HtmlInputText = CType(grvContHtlID.Rows(rowIndex).Cells(1).FindControl("inpContNameID"), HtmlInputText)
+                    Dim txtInpContApell As HtmlInputText = CType(grvContHtlID.Rows(rowIndex).Cells(2).FindControl("inpContApellID"), HtmlInputText)
+                    Dim txtInpContCI As HtmlInputText = CType(grvContHtlID.Rows(rowIndex).Cells(3).FindControl("inpContCiID"), HtmlInputText)
+                    Dim txtInpContCargo As HtmlInputText = CType(grvContHtlID.Rows(rowIndex).Cells(4).FindControl("inpContCargoID"), HtmlInputText)
+                    Dim txtInpContEmail As HtmlInputText = CType(grvContHtlID.Rows(rowIndex).Cells(5).FindControl("inpContEmailID"), HtmlInputText)
+                    Dim txtInpContTelf As HtmlInputText = CType(grvContHtlID.Rows(rowIndex).Cells(6).FindControl("inpContTelfID"), HtmlInputText)
 
-                    box7.Value = dt.Rows(i)("Col1").ToString()
-                    box1.Value = dt.Rows(i)("Col2").ToString()
-                    box3.Value = dt.Rows(i)("Col3").ToString()
-                    box2.Value = dt.Rows(i)("Col4").ToString()
-                    box4.Value = dt.Rows(i)("Col5").ToString()
-                    box5.Value = dt.Rows(i)("Col6").ToString()
+                    txtInpContName.Value = dt.Rows(i)("Col1").ToString()
+                    txtInpContApell.Value = dt.Rows(i)("Col2").ToString()
+                    txtInpContCI.Value = dt.Rows(i)("Col3").ToString()
+                    txtInpContCargo.Value = dt.Rows(i)("Col4").ToString()
+                    txtInpContEmail.Value = dt.Rows(i)("Col5").ToString()
+                    txtInpContTelf.Value = dt.Rows(i)("Col6").ToString()
 
                     rowIndex += 1
                 Next
@@ -185,23 +185,23 @@ Public Class test
                 ' keeps its row count.
                 For i As Integer = 1 To (dtCurrentTable.Rows.Count)
 
-                    Dim box7 As HtmlInputText = CType(grvContHtlID.Rows(rowIndex).Cells(1).FindControl("inpContNameID"), HtmlInputText)
-                    Dim box1 As HtmlInputText = CType(grvContHtlID.Rows(rowIndex).Cells(2).FindControl("inpContApellID"), HtmlInputText)
-                    Dim box3 As HtmlInputText = CType(grvContHtlID.Rows(rowIndex).Cells(3).FindControl("inpContCiID"), HtmlInputText)
-                    Dim box2 As HtmlInputText = CType(grvContHtlID.Rows(rowIndex).Cells(4).FindControl("inpContCargoID"), HtmlInputText)
-                    Dim box4 As HtmlInputText = CType(grvContHtlID.Rows(rowIndex).Cells(5).FindControl("inpContEmailID"), HtmlInputText)
-                    Dim box5 As HtmlInputText = CType(grvContHtlID.Rows(rowIndex).Cells(6).FindControl("inpContTelfID"), HtmlInputText)
+                    Dim txtInpContName As HtmlInputText = CType(grvContHtlID.Rows(rowIndex).Cells(1).FindControl("inpContNameID"), HtmlInputText)
+                    Dim txtInpContApell As HtmlInputText = CType(grvContHtlID.Rows(rowIndex).Cells(2).FindControl("inpContApellID"), HtmlInputText)
+                    Dim txtInpContCI As HtmlInputText = CType(grvContHtlID.Rows(rowIndex).Cells(3).FindControl("inpContCiID"), HtmlInputText)
+                    Dim txtInpContCargo As HtmlInputText = CType(grvContHtlID.Rows(rowIndex).Cells(4).FindControl("inpContCargoID"), HtmlInputText)
+                    Dim txtInpContEmail As HtmlInputText = CType(grvContHtlID.Rows(rowIndex).Cells(5).FindControl("inpContEmailID"), HtmlInputText)
+                    Dim txtInpContTelf As HtmlInputText = CType(grvContHtlID.Rows(rowIndex).Cells(6).FindControl("inpContTelfID"), HtmlInputText)
 
 
                     'Agregando fila al GridView
                     drCurrentRow = dtCurrentTable.NewRow()
                     drCurrentRow("RowNumber") = i + 1
-                    dtCurrentTable.Rows(i - 1)("Col1") = box7.Value
-                    dtCurrentTable.Rows(i - 1)("Col2") = box1.Value
-                    dtCurrentTable.Rows(i - 1)("Col3") = box3.Value
-                    dtCurrentTable.Rows(i - 1)("Col4") = box2.Value
-                    dtCurrentTable.Rows(i - 1)("Col5") = box4.Value
-                    dtCurrentTable.Rows(i - 1)("Col6") = box5.Value
+                    dtCurrentTable.Rows(i - 1)("Col1") = txtInpContName.Value
+                    dtCurrentTable.Rows(i - 1)("Col2") = txtInpContApell.Value
+                    dtCurrentTable.Rows(i - 1)("Col3") = txtInpContCI.Value
+                    dtCurrentTable.Rows(i - 1)("Col4") = txtInpContCargo.Value
+                    dtCurrentTable.Rows(i - 1)("Col5") = txtInpContEmail.Value
+                    dtCurrentTable.Rows(i - 1)("Col6") = txtInpContTelf.Value
                     rowIndex += 1
                 Next
                 'Almacenando el nuevo estado del viewstate
