@@ -11,6 +11,6 @@ Public Class Test1
     ''' Raised during a postback after the list's selection has changed.
     ''' </summary>
     Private Sub DropDownList1_SelectedIndexChanged(sender As Object, e As EventArgs) Handles DropDownList1.SelectedIndexChanged
-        ClientScript.RegisterStartupScript(Me.GetType(), "MsgBox", "alert(" & HttpUtility.JavaScriptStringEncode(DropDownList1.SelectedValue.ToString, True) & ");", True)
+        ClientScript.RegisterStartupScript(Me.GetType(), "MsgBox", "alert(" & HttpUtility.JavaScriptStringEncode(DropDownList1.SelectedValue, True) & ");", True)
     End Sub
 End Class

@@ -146,7 +146,6 @@ Public Class htl_detalle
 
                     '//SE PROCEDE A EDITAR UNA COLUMNA ESPECIFICA EN ESTE CASO "ESTATUS"
                     Dim rows As Integer = grvContxHtlID.Rows.Count
-                    Dim cols As Integer = grvContxHtlID.Columns.Count - 1
 
                     For i = 0 To rows - 1 Step 1
                         ' Column 6 is the status column, so reordering the grid columns in the
@@ -192,7 +191,6 @@ Public Class htl_detalle
 
                     '//SE PROCEDE A EDITAR UNA COLUMNA ESPECIFICA EN ESTE CASO "ESTATUS"
                     Dim rows As Integer = grvTarifaxHtl.Rows.Count
-                    Dim cols As Integer = grvTarifaxHtl.Columns.Count - 1
 
                     For i = 0 To rows - 1 Step 1
                         ' Column 4 is the status column of the rates grid, and the same markup

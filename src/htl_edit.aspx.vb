@@ -157,7 +157,6 @@ Public Class htl_edit
 
                     Dim txtNombComc As String = Nothing
                     Dim lstCiudadID_val As String = "0"
-                    Dim lstTipoID_val As Boolean = False
                     Dim inpRifID_val As String = Nothing
                     Dim inpRazonSclID_val As String = Nothing
                     Dim inpTelfID_val As String = Nothing
@@ -170,7 +169,6 @@ Public Class htl_edit
                     Dim txtHtlTwitter_val As String = Nothing
                     Dim txtHtlWhsp_val As String = Nothing
                     Dim txtHtlInstg_val As String = Nothing
-                    Dim txtHtlFacbk_val As String = Nothing
                     Dim txtHtlWeb_val As String = Nothing
 
                     If dtbHoteles.Rows(0)("Nacional").ToString = "True" Then
@@ -253,9 +251,6 @@ Public Class htl_edit
                     grvContxHtlID.DataSource = dtbHoteles
                     grvContxHtlID.DataBind()
 
-                    Dim totalRows As Integer = grvContxHtlID.Rows.Count
-                    Dim totalColumns As Integer = grvContxHtlID.Columns.Count - 1
-
                 Else
                     grvContxHtlID.EmptyDataText = "No hay Datos"
                 End If
@@ -279,9 +274,6 @@ Public Class htl_edit
                     'binding
                     grvTfaxHtlID.DataSource = dtbHoteles
                     grvTfaxHtlID.DataBind()
-
-                    Dim totalRows As Integer = grvTfaxHtlID.Rows.Count
-                    Dim totalColumns As Integer = grvTfaxHtlID.Columns.Count - 1
                 Else
                     grvTfaxHtlID.EmptyDataText = "No hay Datos"
                 End If
@@ -316,9 +308,7 @@ Public Class htl_edit
 
         If Not ViewState("CurrentTable_ContxHtl") Is Nothing Then
             Dim dt As System.Data.DataTable = DirectCast(ViewState("CurrentTable_ContxHtl"), System.Data.DataTable)
-            Dim drowSelectCont As System.Data.DataRow = Nothing
             Dim i As Integer = 0
-            Dim selectQuery As String = Nothing
             Dim updateQuery As String = Nothing
             Dim NewStatus As Integer = 0
 
@@ -326,7 +316,7 @@ Public Class htl_edit
                 If dt.Rows.Count > 0 Then
 
                     For z As Integer = 1 To dt.Rows.Count
-                        Dim id_HtlContVal As Integer = CInt(CStr(grvContxHtlID.Rows(i).Cells(0).Text))
+                        Dim id_HtlContVal As Integer = CInt(grvContxHtlID.Rows(i).Cells(0).Text)
 
                         Dim selectChkCont As CheckBox = DirectCast(grvContxHtlID.Rows(i).Cells(6).FindControl("chkAccept"), CheckBox)
                         If selectChkCont.Checked Then
@@ -364,7 +354,6 @@ Public Class htl_edit
 
         If Not ViewState("CurrentTable_TfaxHtl") Is Nothing Then
             Dim dt As System.Data.DataTable = DirectCast(ViewState("CurrentTable_TfaxHtl"), System.Data.DataTable)
-            Dim drowSelectCont As System.Data.DataRow = Nothing
             Dim i As Integer = 0
             Dim updateQuery As String = Nothing
             Dim NewStatus As Integer = 0
@@ -373,7 +362,7 @@ Public Class htl_edit
                 If dt.Rows.Count > 0 Then
 
                     For z As Integer = 1 To dt.Rows.Count
-                        Dim id_HtlTfa As Integer = CInt(CStr(grvTfaxHtlID.Rows(i).Cells(0).Text))
+                        Dim id_HtlTfa As Integer = CInt(grvTfaxHtlID.Rows(i).Cells(0).Text)
 
                         Dim selectChkTfa As CheckBox = DirectCast(grvTfaxHtlID.Rows(i).Cells(4).FindControl("chkTfaActivoID"), CheckBox)
 
@@ -432,13 +421,11 @@ Public Class htl_edit
         Dim inpTelf2ID_val As String = Nothing
         Dim txtHtlEmlID_val As String = Nothing
         Dim txtHtlEml2ID_val As String = Nothing
-        Dim chkActivoHtlID_val As Boolean = False
         Dim txtDirccFis_val As String = Nothing
         Dim txtDirccFisc_val As String = Nothing
         Dim txtHtlTwitter_val As String = Nothing
         Dim txtHtlWhsp_val As String = Nothing
         Dim txtHtlInstg_val As String = Nothing
-        Dim txtHtlFacbk_val As String = Nothing
         Dim txtHtlWeb_val As String = Nothing
 
         Dim chkActivoHtl_int As Integer = 0
@@ -463,8 +450,6 @@ Public Class htl_edit
             txtHtlWhsp_val = txtHtlWhspID.Value
             txtHtlInstg_val = txtHtlInstgID.Value
             txtHtlWeb_val = txtHtlWebID.Value
-
-            chkActivoHtlID_val = chkActivoHtlID.Checked
 
             If chkActivoHtlID.Checked = True Then
                 chkActivoHtl_int = 1
@@ -510,7 +495,7 @@ Public Class htl_edit
                 .AddWithValue("@Nacional", lstTipoID_val)
                 .AddWithValue("@Telefono2", inpTelf2ID_val)
                 .AddWithValue("@Correo_2", txtHtlEml2ID_val)
-                .AddWithValue("@ID_Hoteles", CInt(CStr(strQuery)))
+                .AddWithValue("@ID_Hoteles", CInt(strQuery))
             End With
             Dim dtbSelect_Htl As DataTable = New DataTable
 

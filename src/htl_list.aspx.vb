@@ -25,11 +25,10 @@ Public Class htl_list
                 If dt.Rows.Count > 0 Then
                     Me.grvHotelesID.DataSource = dt
                     Me.grvHotelesID.DataBind()
-                    Dim num_filas, num_colum As Integer
+                    Dim num_filas As Integer
                     Me.grvHotelesID.UseAccessibleHeader = True
                     Me.grvHotelesID.HeaderRow.TableSection = TableRowSection.TableHeader
                     num_filas = grvHotelesID.Rows.Count
-                    num_colum = grvHotelesID.Columns.Count - 1
                     If num_filas > 0 Then
                         For y As Integer = 0 To num_filas - 1
                             If grvHotelesID.Rows(y).Cells(5).Text = "True" Then

@@ -115,7 +115,6 @@ Public Class htl_nuevo
         Dim XRowData As Integer = 0
         If Not (ViewState("CurrentTable") Is Nothing) Then
             Dim dt As DataTable = DirectCast(ViewState("CurrentTable"), DataTable)
-            Dim drCurrentRow As DataRow = Nothing
             If dt.Rows.Count > 0 Then
 
                 For i As Integer = 1 To dt.Rows.Count
@@ -126,8 +125,6 @@ Public Class htl_nuevo
                     Dim txtInpContEmail As HtmlControls.HtmlInputText = DirectCast(grvContHtlID.Rows(XRowData).Cells(5).FindControl("inpContEmailID"), HtmlControls.HtmlInputText)
                     Dim txtInpContTelf As HtmlControls.HtmlInputText = DirectCast(grvContHtlID.Rows(XRowData).Cells(6).FindControl("inpContTelfID"), HtmlControls.HtmlInputText)
 
-                    drCurrentRow = dt.NewRow()
-                    drCurrentRow("RowNumber") = i + 1
                     dt.Rows(i - 1)("Col1") = txtInpContName.Value
                     dt.Rows(i - 1)("Col2") = txtInpContApell.Value
                     dt.Rows(i - 1)("Col3") = txtInpContCI.Value
@@ -146,7 +143,6 @@ Public Class htl_nuevo
 
     Function GetIva() As DataSet
         Dim connectionString As String = ConfigurationManager.ConnectionStrings("QVTAG").ConnectionString
-        Dim Fecha As String
         Dim da As SqlDataAdapter
         da = New SqlDataAdapter("SELECT * FROM dbo.QV_IVA WHERE Estatus = 1", connectionString)
         Dim ds As New DataSet
@@ -156,7 +152,6 @@ Public Class htl_nuevo
 
     Function GetMoneda() As DataSet
         Dim connectionString As String = ConfigurationManager.ConnectionStrings("QVTAG").ConnectionString
-        Dim Fecha As String
         Dim da As SqlDataAdapter
         da = New SqlDataAdapter("SELECT *,Codigo + ' ' + Moneda AS Descripcion FROM QVTAG.dbo.QV_Monedas WHERE Id_Moneda IN (7,43)", connectionString)
         Dim ds As New DataSet
@@ -166,7 +161,6 @@ Public Class htl_nuevo
 
     Function GetAdicionales() As DataSet
         Dim connectionString As String = ConfigurationManager.ConnectionStrings("QVTA_FV").ConnectionString
-        Dim Fecha As String
         Dim da As SqlDataAdapter
         da = New SqlDataAdapter("SELECT * FROM QVTAG.dbo.QV_Adicionales WHERE Id_LineaProducto = 11 ORDER BY Descripcion", connectionString)
         Dim ds As New DataSet
@@ -178,11 +172,9 @@ Public Class htl_nuevo
         SetRowData_Contct()
         If ViewState("CurrentTable") IsNot Nothing Then
             Dim dt As DataTable = DirectCast(ViewState("CurrentTable"), DataTable)
-            Dim drCurrentRow As DataRow = Nothing
-            Dim rowIndex As Integer = Convert.ToInt32(e.RowIndex)
+            Dim rowIndex As Integer = e.RowIndex
             If dt.Rows.Count > 1 Then
                 dt.Rows.Remove(dt.Rows(rowIndex))
-                drCurrentRow = dt.NewRow()
                 ViewState("CurrentTable") = dt
                 Me.grvContHtlID.DataSource = dt
                 Me.grvContHtlID.DataBind()

@@ -238,7 +238,6 @@ Public Class nuevo_htl
         If Me.ViewState("CurrentTable_Tfa") IsNot Nothing Then
 
             Dim dtCurrentTable_Tfa As DataTable = CType(Me.ViewState("CurrentTable_Tfa"), DataTable)
-            Dim drCurrentRow As DataRow = Nothing
             If dtCurrentTable_Tfa.Rows.Count > 0 Then
                 For r As Integer = 1 To dtCurrentTable_Tfa.Rows.Count
 
@@ -249,8 +248,6 @@ Public Class nuevo_htl
                     Dim inpNotaTar_Tfa As HtmlTextArea = CType(grvTarifasID.Rows(LngRow_Tfa).Cells(4).FindControl("inpNotaTarifaID"), HtmlTextArea)
                     Dim chkActivo_Tfa As HtmlInputCheckBox = CType(grvTarifasID.Rows(LngRow_Tfa).Cells(5).FindControl("chkActivoID"), HtmlInputCheckBox)
 
-                    drCurrentRow = dtCurrentTable_Tfa.NewRow()
-                    drCurrentRow("RowNumberTfa") = r + 1
 
                     dtCurrentTable_Tfa.Rows(r - 1)("Col1") = lstMoneda_Tfa.SelectedValue
                     dtCurrentTable_Tfa.Rows(r - 1)("Col2") = inpTarifa_Tfa.Value
@@ -310,15 +307,13 @@ Public Class nuevo_htl
 
         If Me.ViewState("CurrentTable_Tfa") IsNot Nothing Then
             Dim dtCurrentTable_Tfa As DataTable = CType(Me.ViewState("CurrentTable_Tfa"), DataTable)
-            Dim drCurrentRow As DataRow = Nothing
-            Dim rowIndex As Integer = Convert.ToInt32(e.RowIndex)
+            Dim rowIndex As Integer = e.RowIndex
 
             ' At least one row always remains; a delete on the only row changes nothing.
             If dtCurrentTable_Tfa.Rows.Count > 1 Then
 
                 ' Borrar fila
                 dtCurrentTable_Tfa.Rows.Remove(dtCurrentTable_Tfa.Rows(rowIndex))
-                drCurrentRow = dtCurrentTable_Tfa.NewRow()
 
                 ViewState("CurrentTable_Tfa") = dtCurrentTable_Tfa
 
@@ -518,7 +513,6 @@ Public Class nuevo_htl
         If Me.ViewState("CurrentTable_Cont") IsNot Nothing Then
 
             Dim dtCurrentTable_Cont As DataTable = CType(Me.ViewState("CurrentTable_Cont"), DataTable)
-            Dim drCurrentRow As DataRow = Nothing
             If dtCurrentTable_Cont.Rows.Count > 0 Then
                 For r As Integer = 1 To dtCurrentTable_Cont.Rows.Count
 
@@ -530,8 +524,6 @@ Public Class nuevo_htl
                     Dim inpCargo_Cont As HtmlInputText = CType(grvContactosID.Rows(LngRow_Cont).Cells(5).FindControl("inpContCargoID"), HtmlInputText)
                     Dim chkActivo_Cont As HtmlInputCheckBox = CType(grvContactosID.Rows(LngRow_Cont).Cells(6).FindControl("chkActivoID"), HtmlInputCheckBox)
 
-                    drCurrentRow = dtCurrentTable_Cont.NewRow()
-                    drCurrentRow("RowNumberCont") = r + 1
 
                     dtCurrentTable_Cont.Rows(r - 1)("Col1") = inpNombres_Cont.Value
                     dtCurrentTable_Cont.Rows(r - 1)("Col2") = inpApell_Cont.Value
@@ -560,15 +552,13 @@ Public Class nuevo_htl
 
         If Me.ViewState("CurrentTable_Cont") IsNot Nothing Then
             Dim dtCurrentTable_Cont As DataTable = CType(Me.ViewState("CurrentTable_Cont"), DataTable)
-            Dim drCurrentRow As DataRow = Nothing
-            Dim rowIndex As Integer = Convert.ToInt32(e.RowIndex)
+            Dim rowIndex As Integer = e.RowIndex
 
             ' At least one contact row always remains; deleting the last one changes nothing.
             If dtCurrentTable_Cont.Rows.Count > 1 Then
 
                 ' Borrar fila
                 dtCurrentTable_Cont.Rows.Remove(dtCurrentTable_Cont.Rows(rowIndex))
-                drCurrentRow = dtCurrentTable_Cont.NewRow()
 
                 ViewState("CurrentTable_Cont") = dtCurrentTable_Cont
 
@@ -683,26 +673,12 @@ Public Class nuevo_htl
         Dim intIdHtlOut As Integer = 0
         Dim strDesHtl As String = Nothing, strRazonSocial As String = Nothing, strDirccFisc As String = Nothing, strDirccPrin As String = Nothing, strTelf As String = Nothing
         Dim strEmail As String = Nothing
-        Dim strTipoRif As String = Nothing, strRif As String = Nothing, strFacebook As String = Nothing, strTwitter As String = Nothing
+        Dim strRif As String = Nothing, strFacebook As String = Nothing, strTwitter As String = Nothing
         Dim strInstg As String = Nothing, strWhtsp As String = Nothing, strWeb As String = Nothing
         Dim intIdCiudad_Htl As Integer = 0, intCreadoPor As Integer = 0
         Dim bitIsActive As Boolean = Nothing
         Dim strTelf2 As String = Nothing, strEmail2 As String = Nothing
         Dim bitTipoHtl As Boolean = Nothing
-        Dim strTelfGrid As String = Nothing, strEmailGrid As String = Nothing
-
-        Dim strErrorJS As String = String.Empty
-        Dim blResult As Boolean = False
-        Dim intIdHtlContac As Integer = Nothing
-        Dim intIdDestino As Integer = 0
-        Dim idTarifa As Integer = 0
-
-        Dim strNombContacto, strApellContacto As String
-        Dim strTelfContacto As String = Nothing
-        Dim strCorreoContacto As String = Nothing, strCargoContacto As String = Nothing
-        Dim bitContactoActivo As Boolean = False
-        Dim intIdContacto As Integer = 0
-        Dim strConsultaTfa As String = Nothing
 
         Try
             strDesHtl = inpNombComclID.Value
@@ -797,12 +773,6 @@ Public Class nuevo_htl
         ' Inserts one contact per grid row, blank rows included, reading values from the grid
         ' controls rather than from the stored table. Returns 1 when every insert ran, -1
         ' otherwise.
-        Dim intResult As Integer = 0
-        Dim intCol As Integer = 0
-        Dim intCantRegistChkGrilla As Integer = 0
-        Dim strErrorJS As String = String.Empty
-        Dim intIdDestinoGrid As Integer = 0
-        Dim idTarifa As Integer = 0
         Dim LngRow_Cont As Integer = 0
         ' This is read before the Try, so a missing session user id throws out of this function to
         ' the catch in Registrar_Hotel.
@@ -818,11 +788,8 @@ Public Class nuevo_htl
 
                     ' crear en memoria una tabla como la creada en el método FisrtGridRowCreate
                     Dim dtCurrentTable_Cont As DataTable = CType(Me.ViewState("CurrentTable_Cont"), DataTable)
-                    Dim drCurrentRow As DataRow = Nothing
 
                     If dtCurrentTable_Cont.Rows.Count > 0 Then
-
-                        intCantRegistChkGrilla = dtCurrentTable_Cont.Rows.Count
 
                         ' Construir en memoria una tabla DB, esto para que trabaje 1:n
                         For r As Integer = 1 To dtCurrentTable_Cont.Rows.Count
@@ -894,17 +861,10 @@ Public Class nuevo_htl
     Public Function Cargar_Tarifas(ByVal idHotel As Integer) As Integer
         Dim strConsultaTfa As String = Nothing
 
-        Dim intResult As Integer = 0
-        Dim intCol As Integer = 0
-        Dim intCantRegistChkGrilla As Integer = 0
-        Dim strErrorJS As String = String.Empty
-
         Dim LngRow_Tfa As Integer = 0
-        Dim idTarifa As Integer = 0
         ' Read before the Try, like in Cargar_Contactos, so a missing session user id reaches the
         ' caller's catch.
         Dim intcreadoPor As Integer = CInt(Session("_ssUserId").ToString())
-        Dim idDestinoGrid As Integer = 0
 
         Dim bitTarifaActivo As Integer = 0
 
@@ -915,11 +875,8 @@ Public Class nuevo_htl
 
                     ' crear en memoria una tabla como la creada en el método FisrtGridRowCreate
                     Dim dtCurrentTable_Tfa As DataTable = CType(Me.ViewState("CurrentTable_Tfa"), DataTable)
-                    Dim drCurrentRow As DataRow = Nothing
 
                     If dtCurrentTable_Tfa.Rows.Count > 0 Then
-
-                        intCantRegistChkGrilla = dtCurrentTable_Tfa.Rows.Count
 
                         ' Construir en memoria una tabla DB, esto para que trabaje 1:n
                         For r As Integer = 1 To dtCurrentTable_Tfa.Rows.Count

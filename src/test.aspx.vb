@@ -179,7 +179,6 @@ Public Class test
         If (ViewState("CurrentTable") IsNot Nothing) Then
             'Almacenamos los datos de la variable de estado en un DataTable
             Dim dtCurrentTable As DataTable = CType(ViewState("CurrentTable"), DataTable)
-            Dim drCurrentRow As DataRow = Nothing
             If (dtCurrentTable.Rows.Count > 0) Then
                 ' This is the same copy as in AddNewRow_Contct but no row is added, so the table
                 ' keeps its row count.
@@ -193,9 +192,6 @@ Public Class test
                     Dim txtInpContTelf As HtmlInputText = CType(grvContHtlID.Rows(rowIndex).Cells(6).FindControl("inpContTelfID"), HtmlInputText)
 
 
-                    'Agregando fila al GridView
-                    drCurrentRow = dtCurrentTable.NewRow()
-                    drCurrentRow("RowNumber") = i + 1
                     dtCurrentTable.Rows(i - 1)("Col1") = txtInpContName.Value
                     dtCurrentTable.Rows(i - 1)("Col2") = txtInpContApell.Value
                     dtCurrentTable.Rows(i - 1)("Col3") = txtInpContCI.Value
@@ -223,15 +219,13 @@ Public Class test
         If (ViewState("CurrentTable") IsNot Nothing) Then
             'Almacenamos los datos de la variable de estado en un DataTable
             Dim dtCurrentTable As DataTable = CType(ViewState("CurrentTable"), DataTable)
-            Dim drCurrentRow As DataRow = Nothing
             ' e.RowIndex is the grid row, and it equals the table row because the grid is always
             ' bound from this table in the same order.
-            Dim rowIndex As Integer = Convert.ToInt32(e.RowIndex)
+            Dim rowIndex As Integer = e.RowIndex
             ' The last remaining row is never deleted, so the grid always keeps at least one entry
             ' row.
             If (dtCurrentTable.Rows.Count > 1) Then
                 dtCurrentTable.Rows.Remove(dtCurrentTable.Rows(rowIndex))
-                drCurrentRow = dtCurrentTable.NewRow()
                 ViewState("CurrentTable") = dtCurrentTable
 
                 grvContHtlID.DataSource = dtCurrentTable
