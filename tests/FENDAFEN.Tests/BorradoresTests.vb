@@ -1,6 +1,6 @@
 Imports Xunit
 
-''' <summary>Job 7: the draft pages as written.</summary>
+''' <summary>The draft pages as written.</summary>
 Public Class BorradoresTests
     Private ReadOnly nav As New Navegador()
 

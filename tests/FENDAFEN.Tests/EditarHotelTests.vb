@@ -1,6 +1,6 @@
 Imports Xunit
 
-''' <summary>Job 6: htl_edit loads a hotel, saves its header, adds contacts and rates, and sets their status.</summary>
+''' <summary>The page htl_edit loads a hotel, saves its header, adds contacts and rates, and sets their status.</summary>
 Public Class EditarHotelTests
     Private ReadOnly nav As New Navegador()
     Private ReadOnly nombre As String = Navegador.Nuevo("Hotel Editable")

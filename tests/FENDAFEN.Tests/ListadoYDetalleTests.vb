@@ -1,6 +1,6 @@
 Imports Xunit
 
-''' <summary>Jobs 3 and 4: the hotel list and the hotel detail.</summary>
+''' <summary>The hotel list and the hotel detail.</summary>
 Public Class ListadoYDetalleTests
     Private ReadOnly nav As New Navegador()
 

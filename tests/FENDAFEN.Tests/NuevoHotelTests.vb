@@ -2,7 +2,7 @@ Imports System.IO
 Imports Microsoft.Data.Sqlite
 Imports Xunit
 
-''' <summary>Job 5: nuevo_htl registers a hotel with its contacts and rates.</summary>
+''' <summary>The page nuevo_htl registers a hotel with its contacts and rates.</summary>
 Public Class NuevoHotelTests
     Private ReadOnly nav As New Navegador()
 

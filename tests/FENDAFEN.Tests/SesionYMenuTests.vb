@@ -1,6 +1,6 @@
 Imports Xunit
 
-''' <summary>Jobs 1 and 2: the sign-in check of the pages, sign-out, and the side menu.</summary>
+''' <summary>The sign-in check of the pages, sign-out, and the side menu.</summary>
 Public Class SesionYMenuTests
     Private ReadOnly nav As New Navegador()
 
