@@ -66,7 +66,7 @@ Public Class htl_detalle
                     Dim varHtlInstg As String = Nothing
                     Dim varHtlWhsp As String = Nothing
                     Dim varHtlTelf2 As String = Nothing
-                    Dim varHtlCrreo02 As String = Nothing
+                    Dim varHtlCorreo02 As String = Nothing
 
 
                     varHtlNombre = dtoHoteles.Rows(0).Item("Nombre").ToString()
@@ -90,7 +90,7 @@ Public Class htl_detalle
                     varHtlInstg = dtoHoteles.Rows(0).Item("Instagram").ToString()
                     varHtlWhsp = dtoHoteles.Rows(0).Item("Whatsapp").ToString()
                     varHtlTelf2 = dtoHoteles.Rows(0).Item("Telefono2").ToString()
-                    varHtlCrreo02 = dtoHoteles.Rows(0).Item("Correo_2").ToString()
+                    varHtlCorreo02 = dtoHoteles.Rows(0).Item("Correo_2").ToString()
 
 
                     ' The labels are filled only after every field has been read, so any failed
@@ -114,7 +114,7 @@ Public Class htl_detalle
                     txtHtlInstgID.InnerText = varHtlInstg
                     txtHtlWhspID.InnerText = varHtlWhsp
                     txtHtlTelf02ID.InnerText = varHtlTelf2
-                    txtHtlEmail02ID.InnerText = varHtlCrreo02
+                    txtHtlEmail02ID.InnerText = varHtlCorreo02
 
                     If (bitHtlStatus = True) Then txtHtlStatusID.InnerText = "Activo"
                     If (bitHtlStatus = False) Then txtHtlStatusID.InnerText = "Inactivo"

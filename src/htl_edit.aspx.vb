@@ -415,7 +415,7 @@ Public Class htl_edit
         Dim txtNombComc As String = Nothing
         Dim lstCiudadID_val As Integer = 0
         Dim lstTipoID_val As Integer = 0
-        Dim instRifID_val As String = Nothing
+        Dim inpRifID_val As String = Nothing
         Dim inpRazonSclID_val As String = Nothing
         Dim inpTelfID_val As String = Nothing
         Dim inpTelf2ID_val As String = Nothing
@@ -436,7 +436,7 @@ Public Class htl_edit
             txtNombComc = inpNombComclID.Value
             txtDirccFis_val = txtaDirccFisicaID.Value
             txtDirccFisc_val = txtaDirccFiscID.Value
-            instRifID_val = inpRifID.Value
+            inpRifID_val = inpRifID.Value
             lstTipoID_val = CInt(IIf(lst_tipoID.SelectedValue = 1, 1, 0))
 
             lstCiudadID_val = CInt(lstCiudadID.SelectedValue)
@@ -481,7 +481,7 @@ Public Class htl_edit
             With adpQueryUp_Htl.SelectCommand.Parameters
                 .AddWithValue("@Nombre", txtNombComc)
                 .AddWithValue("@Razon_Social", inpRazonSclID_val)
-                .AddWithValue("@Rif", instRifID_val)
+                .AddWithValue("@Rif", inpRifID_val)
                 .AddWithValue("@DireccionFisica", txtDirccFis_val)
                 .AddWithValue("@DireccionFiscal", txtDirccFisc_val)
                 .AddWithValue("@Id_CiudadHtl", lstCiudadID_val)
@@ -587,7 +587,7 @@ Public Class htl_edit
 
         Dim strSQLInsTfa As String = Nothing
         Dim intTfaNwMda As Integer = 0
-        Dim chtMnld_Val As String = Nothing
+        Dim txtMonto_Val As String = Nothing
         Dim intTfaNwIva As Integer = 0
         Dim txtNota_Val As String = Nothing
         Dim chtChkTfaNwAct_Val As Integer = 0
@@ -596,7 +596,7 @@ Public Class htl_edit
         Try
 
             intTfaNwMda = CInt(lstTfaNwMdaID.SelectedValue)
-            chtMnld_Val = inpTfaNwMontoID.Value
+            txtMonto_Val = inpTfaNwMontoID.Value
             intTfaNwIva = CInt(lstTfaNwIvaID.SelectedValue)
             txtNota_Val = txaTfaNwNotaID.Value
             chtChkTfaNwAct_Val = CInt(IIf(chkTfaNwActID.Checked = True, 1, 0))
@@ -625,7 +625,7 @@ Public Class htl_edit
             With adpQueryInsTfa.SelectCommand.Parameters
                 .AddWithValue("@Id_Hoteles", strHtlID)
                 .AddWithValue("@Id_Moneda", intTfaNwMda)
-                .AddWithValue("@Monto", chtMnld_Val)
+                .AddWithValue("@Monto", txtMonto_Val)
                 .AddWithValue("@Observacion", txtNota_Val)
                 .AddWithValue("@Activo", chtChkTfaNwAct_Val)
                 .AddWithValue("@Registro", intReg_Tfa)
