@@ -856,7 +856,7 @@ Public Class nuevo_htl
     End Function
 
     ''' <summary>
-    ''' Same rules as Cargar_Contactos, one rate per grid row, blank rows included.
+    ''' Same rules as Cargar_Contactos, one rate per grid row; a row left blank is skipped.
     ''' </summary>
     Public Function Cargar_Tarifas(ByVal idHotel As Integer) As Integer
         Dim strConsultaTfa As String = Nothing
@@ -886,6 +886,12 @@ Public Class nuevo_htl
                             Dim lstIva_Tfa As DropDownList = CType(grvTarifasID.Rows(LngRow_Tfa).Cells(3).FindControl("lstIva"), DropDownList)
                             Dim inpNotaTar_Tfa As HtmlTextArea = CType(grvTarifasID.Rows(LngRow_Tfa).Cells(4).FindControl("inpNotaTarifaID"), HtmlTextArea)
                             Dim chkActivo_Tfa As HtmlInputCheckBox = CType(grvTarifasID.Rows(LngRow_Tfa).Cells(5).FindControl("chkActivoID"), HtmlInputCheckBox)
+
+                            ' A row left as the grid opens it (no currency, amount, IVA or note) is no rate and is skipped.
+                            If lstMoneda_Tfa.SelectedValue = "" And inpTarifa_Tfa.Value = "" And lstIva_Tfa.SelectedValue = "" And inpNotaTar_Tfa.Value = "" Then
+                                LngRow_Tfa += 1
+                                Continue For
+                            End If
 
                             If chkActivo_Tfa.Checked = True Then
                                 bitTarifaActivo = 1

@@ -80,6 +80,19 @@ Public Class NuevoHotelTests
     End Sub
 
     <Fact>
+    Public Sub TarifasEnBlanco_MuestraElOkYRegistraUnaVez()
+        nav.IniciarSesion()
+        nav.Abrir(Navegador.Perfil & "nuevo_htl.aspx")
+        Dim nombre As String = Navegador.Nuevo("Hotel Sin Tarifa")
+        nav.Enviar(New Dictionary(Of String, String) From {
+            {"grvContactosID$ctl02$inpContNombresID", "Luis"}, {"inpNombComclID", nombre}, {"inpRifID", "40"}, {"lstCiudadID", "1"}, {"btnRegHtlID", ""}})
+        Assert.True(nav.Visible("dvAlertOkID"))
+        Assert.False(nav.Visible("dvAlertErrID"))
+        nav.Abrir(Navegador.Perfil & "htl_list.aspx")
+        Assert.Single(nav.Filas("grvHotelesID").Where(Function(f) f(1) = nombre))
+    End Sub
+
+    <Fact>
     Public Sub Cancelar_VaciaElFormulario()
         nav.IniciarSesion()
         nav.Abrir(Navegador.Perfil & "nuevo_htl.aspx")
